@@ -125,7 +125,7 @@ Public Class frmAviso
     Private Sub RecuperarDiscoProcesador(ByRef BD_CYROREX_Datos As String, ByRef ProcesadorDato As String)
         BD_CYROREX_Datos = ""
         ProcesadorDato = ""
-        Dim connectionString As String = ""
+        Dim connectionString As String = Configuration.ConfigurationManager.ConnectionStrings("Datos").ConnectionString
         Dim sconL As New OleDb.OleDbConnection(connectionString)
         sconL.Open()
         Dim bdCon As New ConexionBD(sconL)

@@ -1,0 +1,5 @@
+' The program's initial variables; this program reads none of them.
+Namespace Utilidades
+Public Class VariablesIniciales
+End Class
+End Namespace
