@@ -464,9 +464,11 @@ Public Class frmAviso
     ''' 257 it reaches -3 after 52 ticks.
     ''' </summary>
     Private Sub tmrCerrar_Tick(sender As System.Object, e As System.EventArgs) Handles tmrCerrar.Tick
-        Me.Height = Me.Height - 5
+        ' The height asked for is checked, since Mono keeps a form at least 2 px high.
+        Dim alto As Integer = Me.Height - 5
+        Me.Height = alto
         Me.Top = Me.Top + 5
-        If Me.Height <= 0 Then
+        If alto <= 0 Then
             tmrCerrar.Enabled = False
             m_Frm = Nothing
             Me.Close()
