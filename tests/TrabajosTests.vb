@@ -30,6 +30,14 @@ Public Class TrabajosTests
         Assert.Equal(colorFondoBoton, f.Panel2.BackColor.ToArgb())
         Assert.True(Esperar(Function() f.Height = 257))
         Assert.True(Esperar(Function() f.IsDisposed))
+        ' A point-of-sale install: the data file's name holds "dvd", and LanguageCode is upper-cased.
+        IO.File.Copy("pruebas.db", "tiendadvd.db", True)
+        Dim tpv As New OleDb.OleDbConnection("Data Source=tiendadvd.db")
+        tpv.Open()
+        f = AvisoAbierto(frmAviso.Instance(tpv, "SERVIDOR", "01", New Redimensionar(tpv, "SERVIDOR", "01"), Point.Empty, New Size(667, 257), ""))
+        Assert.True(f.picTPV.Visible)
+        Assert.False(f.PictureBox1.Visible)
+        f.Close()
     End Sub
 
     <Fact>
@@ -54,8 +62,16 @@ Public Class TrabajosTests
     <Fact>
     Public Sub ActualizarAhora_RegistraElAvisoYCierra()
         Dim conexion = NuevaBase()
+        ' The updater stands where the code names it, "\ActualizadorCYROREX.exe", which Mono reads
+        ' as the root folder; this one writes down its arguments.
+        IO.File.WriteAllText("/ActualizadorCYROREX.exe", "#!/bin/sh" & vbLf & "echo ""$@"" > actualizador.txt" & vbLf)
+        Shell("chmod +x /ActualizadorCYROREX.exe", AppWinStyle.Hide, True)
+        IO.File.Delete("actualizador.txt")
         Dim f = AvisoAbierto(New frmAviso())
         f.cmdActualizar.PerformClick()
+        Dim arrancado = Esperar(Function() IO.File.Exists("actualizador.txt") AndAlso IO.File.ReadAllText("actualizador.txt").StartsWith("PRUEBAS PRODUCCION"))
+        IO.File.Delete("/ActualizadorCYROREX.exe")
+        Assert.True(arrancado)
         Assert.Equal(False, Consulta(conexion, "Select Abierto From Avisos_Plus Where Version='4.2.6'"))
         Assert.Equal("Avisos_Plus", Consulta(conexion, "Select Tabla From BD_Control Where Disco='SERVIDOR01'"))
         Assert.True(f.IsDisposed)

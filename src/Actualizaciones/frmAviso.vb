@@ -294,7 +294,7 @@ Public Class frmAviso
 
     ''' <summary>
     ''' Builds a dotted name from fixed positions: "123456789012" (12 chars) gives "1234.567.9012".
-    ''' At 16 chars the tail is 4 chars when LanguageCode contains "dvd" and 8 otherwise
+    ''' At 16 chars the tail is 4 chars when LanguageCode contains "DVD" and 8 otherwise
     ''' ("1234567890123456" gives "1234.567.90123456"). Longer strings keep 4; any other length
     ''' returns "".
     ''' </summary>
@@ -305,7 +305,7 @@ Public Class frmAviso
         If Ruta.Length = 12 Then
             Obtener_Nombre = Ruta.Substring(0, 4) & "." & Ruta.Substring(4, 3) & "." & Ruta.Substring(Ruta.Length - 4, 4)
         ElseIf Ruta.Length = 16 Then
-            If AppGlobals.LanguageCode.Contains("dvd") Then
+            If AppGlobals.LanguageCode.Contains("DVD") Then
                 Obtener_Nombre = Ruta.Substring(0, 4) & "." & Ruta.Substring(4, 3) & "." & Ruta.Substring(Ruta.Length - 4, 4)
             Else
                 Obtener_Nombre = Ruta.Substring(0, 4) & "." & Ruta.Substring(4, 3) & "." & Ruta.Substring(Ruta.Length - 8, 8)
@@ -388,7 +388,7 @@ Public Class frmAviso
 
         ' Swaps in the TPV image and message at the positions of the normal ones, instead of
         ' showing both.
-        If AppGlobals.LanguageCode.Contains("dvd") Then
+        If AppGlobals.LanguageCode.Contains("DVD") Then
 
             picTPV.Location = PictureBox1.Location
             PictureBox1.Visible = False
@@ -431,6 +431,7 @@ Public Class frmAviso
         Dim an As Integer = sender.height
         Dim brForma As New Drawing2D.LinearGradientBrush(New Point(xt, lt), New Point(xt, lt + an), AppGlobals.Colorizer.ObtenercolorHijo, Color.White)
         e.Graphics.FillRectangle(brForma, xt, lt, al, an)
+        brForma.Dispose()
         lt = lt + (an + 10)
 
     End Sub
@@ -455,6 +456,7 @@ Public Class frmAviso
         Dim an As Integer = sender.height
         Dim brForma As New Drawing2D.LinearGradientBrush(New Point(xt, lt), New Point(xt, lt + an), AppGlobals.Colorizer.ObtenercolorNieto, Color.White)
         e.Graphics.FillRectangle(brForma, xt, lt, al, an)
+        brForma.Dispose()
         lt = lt + (an + 10)
 
     End Sub
@@ -480,8 +482,8 @@ Public Class frmAviso
     End Sub
 
     ''' <summary>
-    ''' Records the notice state first, then builds one string: the updater exe name followed by
-    ''' LanguageCode, the Configuracion environment, disco_DB and the installer folder, separated by
+    ''' Records the notice state first, then starts the updater exe with LanguageCode, the
+    ''' Configuracion environment, disco_DB and the installer folder as its arguments, separated by
     ''' spaces. A failed start is ignored and the form closes anyway.
     ''' </summary>
     Private Sub cmdActualizar_Click(sender As Object, e As EventArgs) Handles cmdActualizar.Click
@@ -491,10 +493,11 @@ Public Class frmAviso
         ' Strips the updater file name from GetLanguageName() to leave only its folder.
         Dim ruta_instalador As String = AppGlobals.GetLanguageName().Replace("\ActualizadorCYROREX.exe", "")
         Dim disco_DB As String = RegistroDiscoVersiones(AppGlobals.LanguageCode)
-        Dim aplicacion_ejecutar As String = "\ActualizadorCYROREX.exe " & AppGlobals.LanguageCode & " " & EntornoPrograma() & " " & disco_DB & " " & ruta_instalador
+        Dim aplicacion_ejecutar As String = "\ActualizadorCYROREX.exe"
+        Dim argumentos As String = AppGlobals.LanguageCode & " " & EntornoPrograma() & " " & disco_DB & " " & ruta_instalador
 
         Try
-            Diagnostics.Process.Start(aplicacion_ejecutar)
+            Diagnostics.Process.Start(aplicacion_ejecutar, argumentos)
 
         Catch ex As Exception
 
@@ -520,7 +523,7 @@ Public Class frmAviso
 
     Private Function RegistroDiscoVersiones(disco As String) As String
         Dim RegistroBaseDatos As String = ""
-        If UCase(AppGlobals.LanguageCode).Contains("dvd") Or UCase(AppGlobals.LanguageCode).Contains("") Then
+        If UCase(AppGlobals.LanguageCode).Contains("DVD") Or UCase(AppGlobals.LanguageCode).Contains("") Then
             RegistroBaseDatos = ""
         End If
         Return RegistroBaseDatos
