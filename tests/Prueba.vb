@@ -43,8 +43,8 @@ Module Prueba
     End Function
 
     ''' <summary>
-    ''' A form whose notice is due whatever the day: Prefix is read as MostrarAviso does on a
-    ''' notice day, and the form is shown.
+    ''' A form whose notice is due whatever the day: InstalledVersion is read as MostrarAviso does
+    ''' on a notice day, and the form is shown.
     ''' </summary>
     Function AvisoAbierto(formulario As frmAviso) As frmAviso
         Assert.True(Llamar(formulario, "HayVersionNueva"))

@@ -52,7 +52,7 @@ Public Class ReglasTests
     Public Sub TextoSQL_DuplicaLasComillas()
         NuevaBase("UPDATE Ruta_Datos_SCAT SET Ruta_Datos='O''NEIL'", "UPDATE Versiones SET Disco='O''NEIL01', Version='123456789012'")
         Dim f As New frmAviso()
-        Assert.Equal("1234.567.9012", AppGlobals.Suffix)
+        Assert.Equal("1234.567.9012", AppGlobals.AvailableVersion)
         Assert.Equal("", Llamar(Nothing, "TextoSQL", New Object() {Nothing}))
     End Sub
 End Class

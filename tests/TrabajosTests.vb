@@ -8,7 +8,7 @@ Public Class TrabajosTests
         Dim f As New frmAviso()
         Assert.Equal("SERVIDOR01", AppGlobals.ApplicationPath)
         Assert.Equal("PRUEBAS", AppGlobals.LanguageCode)
-        Assert.Equal("4.2.5", AppGlobals.Suffix)
+        Assert.Equal("4.2.5", AppGlobals.AvailableVersion)
         Assert.Equal(ColorTranslator.FromHtml("#1F4E79").ToArgb(), f.BackColor.ToArgb())
         Assert.Equal(Not CBool(Llamar(f, "MostrarAviso")), CBool(GetType(frmAviso).GetField("cerrarAviso", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
     End Sub

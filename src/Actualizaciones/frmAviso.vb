@@ -1,11 +1,12 @@
 ' Decides in its constructors whether an update notice is due and, when it is, shows a borderless
 ' window that grows upward into place, waits briefly and then shrinks away. Both constructors fill
 ' shared AppGlobals state: connection, paths, helpers, colours and language code. They then read
-' the available version into Suffix. MostrarAviso puts the installed version into Prefix and
-' allows the notice only on Monday, Wednesday or Friday when EsVersionSuperior(Prefix, Suffix) is
-' True; otherwise cerrarAviso makes Shown close the form at once. Load fills the labels from
-' Prefix and Suffix and starts the tmrAbrir, tmrEspera, tmrCerrar chain, while Actualizar records
-' the notice state and launches the updater.
+' the available version into AvailableVersion. MostrarAviso puts the installed version into
+' InstalledVersion and allows the notice only on Monday, Wednesday or Friday when
+' EsVersionSuperior(InstalledVersion, AvailableVersion) is True; otherwise cerrarAviso makes Shown
+' close the form at once. Load fills the labels from InstalledVersion and AvailableVersion and
+' starts the tmrAbrir, tmrEspera, tmrCerrar chain, while Actualizar records the notice state and
+' launches the updater.
 Imports App.Core
 Imports Utilidades
 Imports System.IO
@@ -34,7 +35,8 @@ Public Class frmAviso
 
     ''' <summary>
     ''' The order here matters: Connection must exist before DiscoInstalacion, ApplicationPath
-    ''' before ObtenerVersionDisponibleBD, and Suffix before MostrarAviso compares against it.
+    ''' before ObtenerVersionDisponibleBD, and AvailableVersion before MostrarAviso compares
+    ''' against it.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
@@ -61,7 +63,7 @@ Public Class frmAviso
         ' StatusText was just set to "", and Traducir only translates a non-empty language, so
         ' this call leaves the designer texts as they are.
         Traducir(AppGlobals.StatusText)
-        AppGlobals.Suffix = ObtenerVersionDisponibleBD()
+        AppGlobals.AvailableVersion = ObtenerVersionDisponibleBD()
         AppGlobals.AppVersion = Application.StartupPath & "" & AppGlobals.GetLanguageName()
         If MostrarAviso() = False Then
             cerrarAviso = True
@@ -95,7 +97,7 @@ Public Class frmAviso
         Me.Top = AppGlobals.WindowLocation.Y
         Me.Left = AppGlobals.WindowLocation.X
         Traducir(_idioma)
-        AppGlobals.Suffix = ObtenerVersionDisponibleBD()
+        AppGlobals.AvailableVersion = ObtenerVersionDisponibleBD()
         AppGlobals.AppVersion = Application.StartupPath & "" & AppGlobals.GetLanguageName()
         If MostrarAviso() = False Then
             cerrarAviso = True
@@ -186,8 +188,8 @@ Public Class frmAviso
     End Function
 
     ''' <summary>
-    ''' The day is checked first, so HayVersionNueva, and with it the assignment of Prefix, runs
-    ''' only on notice days.
+    ''' The day is checked first, so HayVersionNueva, and with it the assignment of
+    ''' InstalledVersion, runs only on notice days.
     ''' </summary>
     Private Function MostrarAviso() As Boolean
         Dim mostrar As Boolean = False
@@ -240,15 +242,15 @@ Public Class frmAviso
     Private Function HayVersionNueva() As Boolean
         Dim hay As Boolean = False
         Try
-            AppGlobals.Prefix = ObtenerVersionInstalada()
-            If AppGlobals.Prefix.Contains(".") Then
-                AppGlobals.Prefix = AppGlobals.Prefix
+            AppGlobals.InstalledVersion = ObtenerVersionInstalada()
+            If AppGlobals.InstalledVersion.Contains(".") Then
+                AppGlobals.InstalledVersion = AppGlobals.InstalledVersion
             Else
-                AppGlobals.Prefix = Obtener_Nombre(AppGlobals.Prefix)
+                AppGlobals.InstalledVersion = Obtener_Nombre(AppGlobals.InstalledVersion)
             End If
             ' The first argument is the one that must compare higher, so this is True only when
-            ' Prefix beats Suffix.
-            If EsVersionSuperior(AppGlobals.Prefix, AppGlobals.Suffix) Then
+            ' InstalledVersion beats AvailableVersion.
+            If EsVersionSuperior(AppGlobals.InstalledVersion, AppGlobals.AvailableVersion) Then
                 hay = True
             End If
         Catch ex As Exception
@@ -275,12 +277,12 @@ Public Class frmAviso
     End Function
 
     ''' <summary>
-    ''' True when the Versiones row for ApplicationPath joined with Prefix has Version &gt;= 1, and
-    ''' in that case deletes the file at AppVersion if it exists.
+    ''' True when the Versiones row for ApplicationPath joined with InstalledVersion has
+    ''' Version &gt;= 1, and in that case deletes the file at AppVersion if it exists.
     ''' </summary>
     Private Function HayVersionDescargada() As Boolean
         HayVersionDescargada = False
-        Dim DT As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("Select * From Versiones Where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "" & TextoSQL(AppGlobals.Prefix) & "'")
+        Dim DT As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("Select * From Versiones Where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "" & TextoSQL(AppGlobals.InstalledVersion) & "'")
 
         If DT.Read = True Then
             If DT("Version") >= 1 Then
@@ -382,9 +384,9 @@ Public Class frmAviso
         ' designer texts do not.
         lblAviso.Text = lblAviso.Text.Replace("$CLIENTE$", AppGlobals.LanguageCode)
         lblTipoPrograma.Text = lblTipoPrograma.Text.Replace("$CLIENTE$", AppGlobals.GetLanguageTag())
-        ' $actual$ receives Suffix, the version read from Versiones, and $instalada$ receives
-        ' Prefix, the version read from Aviso_Plus.
-        lblInfoVersiones.Text = lblInfoVersiones.Text.Replace("$actual$", AppGlobals.Suffix).Replace("$instalada$", AppGlobals.Prefix)
+        ' $actual$ receives AvailableVersion, the version read from Versiones, and $instalada$
+        ' receives InstalledVersion, the version read from Aviso_Plus.
+        lblInfoVersiones.Text = lblInfoVersiones.Text.Replace("$actual$", AppGlobals.AvailableVersion).Replace("$instalada$", AppGlobals.InstalledVersion)
 
         ' Swaps in the TPV image and message at the positions of the normal ones, instead of
         ' showing both.
@@ -530,22 +532,22 @@ Public Class frmAviso
     End Function
 
     ''' <summary>
-    ''' If the first active Avisos_Importanes row's idioma equals Prefix, the Avisos_Plus row for
-    ''' that version is set Abierto=FALSE, otherwise TRUE; both updates also pass a BD_Control
-    ''' update for ApplicationPath. With no active row, Prefix is written into Versiones for
-    ''' ApplicationPath.
+    ''' If the first active Avisos_Importanes row's idioma equals InstalledVersion, the Avisos_Plus
+    ''' row for that version is set Abierto=FALSE, otherwise TRUE; both updates also pass a
+    ''' BD_Control update for ApplicationPath. With no active row, InstalledVersion is written into
+    ''' Versiones for ApplicationPath.
     ''' </summary>
     Private Sub ComprobarDB_FenmeNixLocal()
         Dim DT As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("Select * From Avisos_Importanes where Activo=true")
 
         If DT.Read = True Then
-            If DT("idioma") = AppGlobals.Prefix Then
-                AppGlobals.Database.Update_BD_Local("Avisos_Plus", "Abierto=FALSE where Version='" & TextoSQL(AppGlobals.Prefix) & "'", "", True, "UPDATE BD_Control where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "'", True, "", "", "", 0)
+            If DT("idioma") = AppGlobals.InstalledVersion Then
+                AppGlobals.Database.Update_BD_Local("Avisos_Plus", "Abierto=FALSE where Version='" & TextoSQL(AppGlobals.InstalledVersion) & "'", "", True, "UPDATE BD_Control where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "'", True, "", "", "", 0)
             Else
-                AppGlobals.Database.Update_BD_Local("Avisos_Plus", "Abierto=TRUE where Version='" & TextoSQL(AppGlobals.Prefix) & "'", "", True, "UPDATE BD_Control where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "'", True, "", "", "", 0)
+                AppGlobals.Database.Update_BD_Local("Avisos_Plus", "Abierto=TRUE where Version='" & TextoSQL(AppGlobals.InstalledVersion) & "'", "", True, "UPDATE BD_Control where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "'", True, "", "", "", 0)
             End If
         Else
-            AppGlobals.Database.GrabacionBD("Update Versiones SET Version='" & TextoSQL(AppGlobals.Prefix) & "' Where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "'")
+            AppGlobals.Database.GrabacionBD("Update Versiones SET Version='" & TextoSQL(AppGlobals.InstalledVersion) & "' Where Disco='" & TextoSQL(AppGlobals.ApplicationPath) & "'")
         End If
     End Sub
 

@@ -24,8 +24,8 @@ Friend ApplicationPath As String
 Friend WindowSize As System.Drawing.Size
 Friend WindowLocation As Point
 Friend AppVersion As String
-Friend Prefix As String = ""
-Friend Suffix As String = ""
+Friend InstalledVersion As String = ""
+Friend AvailableVersion As String = ""
 
 ''' <summary>
 ''' The Boolean returned on each path is a resource integer compared with zero, not a literal.
