@@ -41,17 +41,17 @@ Public Class frmAviso
     Public Sub New()
         InitializeComponent()
         ' Both arguments are passed ByRef, so the first row of Ruta_Datos_SCAT ends up in
-        ' AppGlobals.ServerName and ReportPath before ApplicationPath is built from them.
-        RecuperarDiscoProcesador(AppGlobals.ServerName, AppGlobals.ReportPath)
+        ' AppGlobals.DataPath and Processor before ApplicationPath is built from them.
+        RecuperarDiscoProcesador(AppGlobals.DataPath, AppGlobals.Processor)
         AppGlobals.Database = ConexionBD.AbrirConexion()
         AppGlobals.Connection = AppGlobals.Database._conexion
-        AppGlobals.ApplicationPath = AppGlobals.ServerName & AppGlobals.ReportPath
+        AppGlobals.ApplicationPath = AppGlobals.DataPath & AppGlobals.Processor
         ' DiscoInstalacion reads AppGlobals.Connection and Database._conexion, so it has to follow
         ' the two assignments above.
         AppGlobals.LanguageCode = DiscoInstalacion()
-        AppGlobals.Resizer = New Utilidades.Redimensionar(AppGlobals.Connection, AppGlobals.ServerName, AppGlobals.ReportPath)
-        AppGlobals.Colorizer = New Utilidades.Colorear(AppGlobals.Connection, AppGlobals.ServerName, AppGlobals.ReportPath, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "" & Me.GetType().ToString())
-        AppGlobals.Helpers = New Utilidades.Utilidades1(AppGlobals.Database, AppGlobals.ServerName, AppGlobals.ReportPath, AppGlobals.LanguageCode, Application.StartupPath)
+        AppGlobals.Resizer = New Utilidades.Redimensionar(AppGlobals.Connection, AppGlobals.DataPath, AppGlobals.Processor)
+        AppGlobals.Colorizer = New Utilidades.Colorear(AppGlobals.Connection, AppGlobals.DataPath, AppGlobals.Processor, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "" & Me.GetType().ToString())
+        AppGlobals.Helpers = New Utilidades.Utilidades1(AppGlobals.Database, AppGlobals.DataPath, AppGlobals.Processor, AppGlobals.LanguageCode, Application.StartupPath)
         AppGlobals.Colorizer.ColorearFormulario(Me)
         Me.Top = 0
         Me.Left = 0
@@ -79,17 +79,17 @@ Public Class frmAviso
         InitializeComponent()
         AppGlobals.Connection = conexion
         AppGlobals.Database = New ConexionBD(AppGlobals.Connection)
-        AppGlobals.ApplicationPath = AppGlobals.ServerName & AppGlobals.ReportPath
+        AppGlobals.ApplicationPath = AppGlobals.DataPath & AppGlobals.Processor
         AppGlobals.Resizer = _tam
         AppGlobals.Colorizer = New Utilidades.Colorear(conexion, disco, proc, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "" & Me.Name)
-        AppGlobals.ServerName = disco
-        AppGlobals.ReportPath = proc
-        ' Recomputed because ServerName and ReportPath were only replaced on the two lines above;
+        AppGlobals.DataPath = disco
+        AppGlobals.Processor = proc
+        ' Recomputed because DataPath and Processor were only replaced on the two lines above;
         ' this is the value later queries use.
-        AppGlobals.ApplicationPath = AppGlobals.ServerName & AppGlobals.ReportPath
+        AppGlobals.ApplicationPath = AppGlobals.DataPath & AppGlobals.Processor
         AppGlobals.LanguageCode = DiscoInstalacion()
         AppGlobals.WindowSize = _tamaño
-        AppGlobals.Helpers = New Utilidades.Utilidades1(AppGlobals.Database, AppGlobals.ServerName, AppGlobals.ReportPath, AppGlobals.LanguageCode, Application.StartupPath)
+        AppGlobals.Helpers = New Utilidades.Utilidades1(AppGlobals.Database, AppGlobals.DataPath, AppGlobals.Processor, AppGlobals.LanguageCode, Application.StartupPath)
         AppGlobals.Colorizer.ColorearFormulario(Me)
         ' Scales the form from its designed size to the caller's size before it is positioned.
         AppGlobals.Resizer.CambiarTamaño(Me, Me.Width, Me.Height, AppGlobals.WindowSize.Width, AppGlobals.WindowSize.Height, False)

@@ -8,7 +8,7 @@ Public Class Colorear
     Private hijo As Color
     Private nieto As Color
 
-    Public Sub New(conexion As OleDb.OleDbConnection, servidor As String, ruta As String, nombre As String)
+    Public Sub New(conexion As OleDb.OleDbConnection, disco As String, procesador As String, nombre As String)
         Dim DT As DataTableReader = New ConexionBD(conexion).ConsultaBD_DataTableReader("Select * From Colores Where Formulario=@p0", nombre)
         If DT.Read() Then
             fondo = ColorTranslator.FromHtml(DT("Fondo"))

@@ -1,7 +1,7 @@
 ' Resizes forms: CambiarTamaño scales a form and its controls from the old size to the new.
 Namespace Utilidades
 Public Class Redimensionar
-    Public Sub New(conexion As OleDb.OleDbConnection, servidor As String, ruta As String)
+    Public Sub New(conexion As OleDb.OleDbConnection, disco As String, procesador As String)
     End Sub
 
     ''' <summary>

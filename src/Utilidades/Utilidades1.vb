@@ -4,7 +4,7 @@ Namespace Utilidades
 Partial Public Class Utilidades1
     Private ReadOnly carpetaPrograma As String
 
-    Public Sub New(baseDatos As ConexionBD, servidor As String, ruta As String, idioma As String, carpeta As String)
+    Public Sub New(baseDatos As ConexionBD, disco As String, procesador As String, discoInstalacion As String, carpeta As String)
         carpetaPrograma = carpeta
     End Sub
 

@@ -17,8 +17,8 @@ Friend StatusText As String
 Friend Languages As Utilidades.Idiomas
 Friend LanguageCode As String
 Friend Database As Utilidades.ConexionBD
-Friend ServerName As String
-Friend ReportPath As String
+Friend DataPath As String
+Friend Processor As String
 Friend Helpers As Utilidades.Utilidades1
 Friend ApplicationPath As String
 Friend WindowSize As System.Drawing.Size
