@@ -59,12 +59,12 @@ Public Class frmAviso
         ' the (0,0) location.
         AppGlobals.WindowLocation = Me.Location
         AppGlobals.WindowSize = Me.Size
-        AppGlobals.StatusText = ""
-        ' StatusText was just set to "", and Traducir only translates a non-empty language, so
-        ' this call leaves the designer texts as they are.
-        Traducir(AppGlobals.StatusText)
+        AppGlobals.TranslationLanguage = ""
+        ' TranslationLanguage was just set to "", and Traducir only translates a non-empty language,
+        ' so this call leaves the designer texts as they are.
+        Traducir(AppGlobals.TranslationLanguage)
         AppGlobals.AvailableVersion = ObtenerVersionDisponibleBD()
-        AppGlobals.AppVersion = Application.StartupPath & "" & AppGlobals.GetLanguageName()
+        AppGlobals.UpdaterPath = Application.StartupPath & "" & AppGlobals.GetLanguageName()
         If MostrarAviso() = False Then
             cerrarAviso = True
         End If
@@ -98,7 +98,7 @@ Public Class frmAviso
         Me.Left = AppGlobals.WindowLocation.X
         Traducir(_idioma)
         AppGlobals.AvailableVersion = ObtenerVersionDisponibleBD()
-        AppGlobals.AppVersion = Application.StartupPath & "" & AppGlobals.GetLanguageName()
+        AppGlobals.UpdaterPath = Application.StartupPath & "" & AppGlobals.GetLanguageName()
         If MostrarAviso() = False Then
             cerrarAviso = True
         End If
@@ -278,7 +278,7 @@ Public Class frmAviso
 
     ''' <summary>
     ''' True when the Versiones row for ApplicationPath joined with InstalledVersion has
-    ''' Version &gt;= 1, and in that case deletes the file at AppVersion if it exists.
+    ''' Version &gt;= 1, and in that case deletes the file at UpdaterPath if it exists.
     ''' </summary>
     Private Function HayVersionDescargada() As Boolean
         HayVersionDescargada = False
@@ -287,8 +287,8 @@ Public Class frmAviso
         If DT.Read = True Then
             If DT("Version") >= 1 Then
                 HayVersionDescargada = True
-                If File.Exists(AppGlobals.AppVersion) Then
-                    File.Delete(AppGlobals.AppVersion)
+                If File.Exists(AppGlobals.UpdaterPath) Then
+                    File.Delete(AppGlobals.UpdaterPath)
                 End If
             End If
         End If

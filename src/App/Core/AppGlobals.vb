@@ -13,7 +13,7 @@ Friend Connection As OleDb.OleDbConnection
 Friend InitialVariables As New Utilidades.VariablesIniciales
 Friend Resizer As Utilidades.Redimensionar
 Friend Colorizer As Utilidades.Colorear
-Friend StatusText As String
+Friend TranslationLanguage As String
 Friend Languages As Utilidades.Idiomas
 Friend LanguageCode As String
 Friend Database As Utilidades.ConexionBD
@@ -23,7 +23,7 @@ Friend Helpers As Utilidades.Utilidades1
 Friend ApplicationPath As String
 Friend WindowSize As System.Drawing.Size
 Friend WindowLocation As Point
-Friend AppVersion As String
+Friend UpdaterPath As String
 Friend InstalledVersion As String = ""
 Friend AvailableVersion As String = ""
 
