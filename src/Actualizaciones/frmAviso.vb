@@ -146,7 +146,6 @@ Public Class frmAviso
     ''' and translates this form's texts.
     ''' </summary>
     Private Sub Traducir(idioma As String)
-        Dim bdIdioma As New ConexionBD(AppGlobals.Connection)
         If idioma <> "" Then
             AppGlobals.Languages = New Idiomas()
             AppGlobals.Languages.TraducirFormulario(AppGlobals.Connection, Me)
@@ -174,8 +173,7 @@ Public Class frmAviso
     ''' the connection string contains "sde" or "scb" in any case; the result is upper-cased.
     ''' </summary>
     Private Function DiscoInstalacion() As String
-        Dim DiscoCarga As String = ""
-        DiscoCarga = Split(System.IO.Path.GetFileName(AppGlobals.Connection.DataSource), ".")(0)
+        Dim DiscoCarga As String = Split(System.IO.Path.GetFileName(AppGlobals.Connection.DataSource), ".")(0)
         If (LCase(AppGlobals.Database._conexion.ConnectionString).Contains("sde") Or LCase(AppGlobals.Database._conexion.ConnectionString).Contains("scb")) Then
             DiscoCarga = AppGlobals.Connection.Database
         End If
@@ -183,8 +181,7 @@ Public Class frmAviso
     End Function
 
     Private Function HayConexion() As Boolean
-        Dim hay As Boolean = False
-        Return hay
+        Return False
     End Function
 
     ''' <summary>
@@ -243,9 +240,7 @@ Public Class frmAviso
         Dim hay As Boolean = False
         Try
             AppGlobals.InstalledVersion = ObtenerVersionInstalada()
-            If AppGlobals.InstalledVersion.Contains(".") Then
-                AppGlobals.InstalledVersion = AppGlobals.InstalledVersion
-            Else
+            If AppGlobals.InstalledVersion.Contains(".") = False Then
                 AppGlobals.InstalledVersion = Obtener_Nombre(AppGlobals.InstalledVersion)
             End If
             ' The first argument is the one that must compare higher, so this is True only when
@@ -300,21 +295,21 @@ Public Class frmAviso
     ''' ("1234567890123456" gives "1234.567.90123456"). Longer strings keep 4; any other length
     ''' returns "".
     ''' </summary>
-    Private Function Obtener_Nombre(Ruta As String) As String
+    Private Function Obtener_Nombre(version As String) As String
 
         Obtener_Nombre = ""
 
-        If Ruta.Length = 12 Then
-            Obtener_Nombre = Ruta.Substring(0, 4) & "." & Ruta.Substring(4, 3) & "." & Ruta.Substring(Ruta.Length - 4, 4)
-        ElseIf Ruta.Length = 16 Then
+        If version.Length = 12 Then
+            Obtener_Nombre = version.Substring(0, 4) & "." & version.Substring(4, 3) & "." & version.Substring(version.Length - 4, 4)
+        ElseIf version.Length = 16 Then
             If AppGlobals.LanguageCode.Contains("DVD") Then
-                Obtener_Nombre = Ruta.Substring(0, 4) & "." & Ruta.Substring(4, 3) & "." & Ruta.Substring(Ruta.Length - 4, 4)
+                Obtener_Nombre = version.Substring(0, 4) & "." & version.Substring(4, 3) & "." & version.Substring(version.Length - 4, 4)
             Else
-                Obtener_Nombre = Ruta.Substring(0, 4) & "." & Ruta.Substring(4, 3) & "." & Ruta.Substring(Ruta.Length - 8, 8)
+                Obtener_Nombre = version.Substring(0, 4) & "." & version.Substring(4, 3) & "." & version.Substring(version.Length - 8, 8)
             End If
 
-        ElseIf Ruta.Length > 16 Then
-            Obtener_Nombre = Ruta.Substring(0, 4) & "." & Ruta.Substring(4, 3) & "." & Ruta.Substring(Ruta.Length - 4, 4)
+        ElseIf version.Length > 16 Then
+            Obtener_Nombre = version.Substring(0, 4) & "." & version.Substring(4, 3) & "." & version.Substring(version.Length - 4, 4)
         End If
     End Function
 
@@ -429,12 +424,12 @@ Public Class frmAviso
     Private Sub frAvisoRenovacion_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles frAvisoRenovacion.Paint
         Dim lt As Integer = 10
         Dim xt As Integer = 10
-        Dim al As Integer = sender.width
-        Dim an As Integer = sender.height
-        Dim brForma As New Drawing2D.LinearGradientBrush(New Point(xt, lt), New Point(xt, lt + an), AppGlobals.Colorizer.ObtenercolorHijo, Color.White)
-        e.Graphics.FillRectangle(brForma, xt, lt, al, an)
+        Dim ancho As Integer = sender.width
+        Dim alto As Integer = sender.height
+        Dim brForma As New Drawing2D.LinearGradientBrush(New Point(xt, lt), New Point(xt, lt + alto), AppGlobals.Colorizer.ObtenercolorHijo, Color.White)
+        e.Graphics.FillRectangle(brForma, xt, lt, ancho, alto)
         brForma.Dispose()
-        lt = lt + (an + 10)
+        lt = lt + (alto + 10)
 
     End Sub
 
@@ -451,15 +446,15 @@ Public Class frmAviso
     ''' Same gradient technique as frAvisoRenovacion_Paint but with ObtenercolorNieto and a 5 px
     ''' offset.
     ''' </summary>
-    Private Sub frame2_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel2.Paint
+    Private Sub Panel2_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Panel2.Paint
         Dim lt As Integer = 5
         Dim xt As Integer = 5
-        Dim al As Integer = sender.width
-        Dim an As Integer = sender.height
-        Dim brForma As New Drawing2D.LinearGradientBrush(New Point(xt, lt), New Point(xt, lt + an), AppGlobals.Colorizer.ObtenercolorNieto, Color.White)
-        e.Graphics.FillRectangle(brForma, xt, lt, al, an)
+        Dim ancho As Integer = sender.width
+        Dim alto As Integer = sender.height
+        Dim brForma As New Drawing2D.LinearGradientBrush(New Point(xt, lt), New Point(xt, lt + alto), AppGlobals.Colorizer.ObtenercolorNieto, Color.White)
+        e.Graphics.FillRectangle(brForma, xt, lt, ancho, alto)
         brForma.Dispose()
-        lt = lt + (an + 10)
+        lt = lt + (alto + 10)
 
     End Sub
 
