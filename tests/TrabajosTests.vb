@@ -1,4 +1,4 @@
-' One test for each job in JOBS.md, through the program's own code.
+' One test for each thing the program does, through the program's own code.
 Public Class TrabajosTests
     Private ReadOnly colorFondoBoton As Integer = ColorTranslator.FromHtml("#2E75B6").ToArgb()
 
