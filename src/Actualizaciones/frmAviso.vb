@@ -1,12 +1,11 @@
 ' Decides in its constructors whether an update notice is due and, when it is, shows a borderless
 ' window that grows upward into place, waits briefly and then shrinks away. Both constructors fill
 ' shared AppGlobals state: connection, paths, helpers, colours and language code. They then read
-' the available version into AvailableVersion. MostrarAviso puts the installed version into
-' InstalledVersion and allows the notice only on Monday, Wednesday or Friday when
-' EsVersionSuperior(InstalledVersion, AvailableVersion) is True; otherwise cerrarAviso makes Shown
-' close the form at once. Load fills the labels from InstalledVersion and AvailableVersion and
-' starts the tmrAbrir, tmrEspera, tmrCerrar chain, while Actualizar records the notice state and
-' launches the updater.
+' the available version into AvailableVersion. MostrarAviso puts the installed version into InstalledVersion and
+' allows the notice only on Monday, Wednesday or Friday when EsVersionSuperior(InstalledVersion, AvailableVersion) is
+' True; otherwise cerrarAviso makes Shown close the form at once. Load fills the labels from
+' InstalledVersion and AvailableVersion and starts the tmrAbrir, tmrEspera, tmrCerrar chain, while Actualizar records
+' the notice state and launches the updater.
 Imports App.Core
 Imports Utilidades
 Imports System.IO
@@ -35,8 +34,7 @@ Public Class frmAviso
 
     ''' <summary>
     ''' The order here matters: Connection must exist before DiscoInstalacion, ApplicationPath
-    ''' before ObtenerVersionDisponibleBD, and AvailableVersion before MostrarAviso compares
-    ''' against it.
+    ''' before ObtenerVersionDisponibleBD, and AvailableVersion before MostrarAviso compares against it.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
@@ -60,8 +58,8 @@ Public Class frmAviso
         AppGlobals.WindowLocation = Me.Location
         AppGlobals.WindowSize = Me.Size
         AppGlobals.TranslationLanguage = ""
-        ' TranslationLanguage was just set to "", and Traducir only translates a non-empty language,
-        ' so this call leaves the designer texts as they are.
+        ' TranslationLanguage was just set to "", and Traducir only translates a non-empty language, so
+        ' this call leaves the designer texts as they are.
         Traducir(AppGlobals.TranslationLanguage)
         AppGlobals.AvailableVersion = ObtenerVersionDisponibleBD()
         AppGlobals.UpdaterPath = Application.StartupPath & "" & AppGlobals.GetLanguageName()
@@ -185,8 +183,8 @@ Public Class frmAviso
     End Function
 
     ''' <summary>
-    ''' The day is checked first, so HayVersionNueva, and with it the assignment of
-    ''' InstalledVersion, runs only on notice days.
+    ''' The day is checked first, so HayVersionNueva, and with it the assignment of InstalledVersion, runs
+    ''' only on notice days.
     ''' </summary>
     Private Function MostrarAviso() As Boolean
         Dim mostrar As Boolean = False
@@ -272,8 +270,8 @@ Public Class frmAviso
     End Function
 
     ''' <summary>
-    ''' True when the Versiones row for ApplicationPath joined with InstalledVersion has
-    ''' Version &gt;= 1, and in that case deletes the file at UpdaterPath if it exists.
+    ''' True when the Versiones row for ApplicationPath joined with InstalledVersion has Version &gt;= 1, and
+    ''' in that case deletes the file at UpdaterPath if it exists.
     ''' </summary>
     Private Function HayVersionDescargada() As Boolean
         HayVersionDescargada = False
@@ -379,8 +377,8 @@ Public Class frmAviso
         ' designer texts do not.
         lblAviso.Text = lblAviso.Text.Replace("$CLIENTE$", AppGlobals.LanguageCode)
         lblTipoPrograma.Text = lblTipoPrograma.Text.Replace("$CLIENTE$", AppGlobals.GetLanguageTag())
-        ' $actual$ receives AvailableVersion, the version read from Versiones, and $instalada$
-        ' receives InstalledVersion, the version read from Aviso_Plus.
+        ' $actual$ receives AvailableVersion, the version read from Versiones, and $instalada$ receives
+        ' InstalledVersion, the version read from Aviso_Plus.
         lblInfoVersiones.Text = lblInfoVersiones.Text.Replace("$actual$", AppGlobals.AvailableVersion).Replace("$instalada$", AppGlobals.InstalledVersion)
 
         ' Swaps in the TPV image and message at the positions of the normal ones, instead of
@@ -527,10 +525,10 @@ Public Class frmAviso
     End Function
 
     ''' <summary>
-    ''' If the first active Avisos_Importanes row's idioma equals InstalledVersion, the Avisos_Plus
-    ''' row for that version is set Abierto=FALSE, otherwise TRUE; both updates also pass a
-    ''' BD_Control update for ApplicationPath. With no active row, InstalledVersion is written into
-    ''' Versiones for ApplicationPath.
+    ''' If the first active Avisos_Importanes row's idioma equals InstalledVersion, the Avisos_Plus row for
+    ''' that version is set Abierto=FALSE, otherwise TRUE; both updates also pass a BD_Control
+    ''' update for ApplicationPath. With no active row, InstalledVersion is written into Versiones for
+    ''' ApplicationPath.
     ''' </summary>
     Private Sub ComprobarDB_FenmeNixLocal()
         Dim DT As DataTableReader = AppGlobals.Database.ConsultaBD_DataTableReader("Select * From Avisos_Importanes where Activo=true")
